@@ -129,6 +129,12 @@ Public Class frmService
         txtServiceUserName.Text = My.User.Name
     End Sub
 
+    Private Sub rbServiceAsUser_CheckedChanged(sender As Object, e As EventArgs) Handles rbServiceAsUser.CheckedChanged
+        txtServiceUserName.Enabled = rbServiceAsUser.Checked
+        txtServicePassword.Enabled = rbServiceAsUser.Checked
+        cmdServiceMe.Enabled = rbServiceAsUser.Checked
+    End Sub
+
     Private Sub frmService_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
             LoadSettings()
