@@ -36,7 +36,9 @@ Public Class Downloader_class
             moProgressBar.Visible = False
             If e.Error IsNot Nothing Then
                 moStatusLabel.Text = "Download failed: " & e.Error.Message
-                WriteToErrorLog(msModuleName, "DownloadFileCompleted", e.Error.Message, Erl)
+                WriteToErrorLog(msModuleName, "DownloadFileCompleted", e.Error.Message, 0)
+                ' WebClient leaves an empty or partial file behind.
+                IO.File.Delete(msSaveAs)
                 Return
             End If
             moStatusLabel.Text = "Download finished: " & msSaveAs
