@@ -13,10 +13,8 @@ Module modINI
                     Dim sTrimmed As String = sLine.Trim
                     If sTrimmed.StartsWith("[") Then
                         bInSection = String.Equals(sTrimmed, "[" & sSection & "]", StringComparison.OrdinalIgnoreCase)
-                    ElseIf bInSection AndAlso sTrimmed.Contains("=") Then
-                        If String.Equals(sTrimmed.Substring(0, sTrimmed.IndexOf("=")).Trim, sKey, StringComparison.OrdinalIgnoreCase) Then
-                            Return sTrimmed.Substring(sTrimmed.IndexOf("=") + 1).Trim
-                        End If
+                    ElseIf bInSection AndAlso IsKeyLine(sTrimmed, sKey) Then
+                        Return sTrimmed.Substring(sTrimmed.IndexOf("=") + 1).Trim
                     End If
                 Next
             End If
@@ -39,10 +37,12 @@ Module modINI
                 Dim sTrimmed As String = oLines(i).Trim
                 If sTrimmed.StartsWith("[") Then
                     If iSection >= 0 Then Exit For
-                    If String.Equals(sTrimmed, "[" & sSection & "]", StringComparison.OrdinalIgnoreCase) Then iSection = i
-                    iInsert = i + 1
+                    If String.Equals(sTrimmed, "[" & sSection & "]", StringComparison.OrdinalIgnoreCase) Then
+                        iSection = i
+                        iInsert = i + 1
+                    End If
                 ElseIf iSection >= 0 Then
-                    If sTrimmed.Contains("=") AndAlso String.Equals(sTrimmed.Substring(0, sTrimmed.IndexOf("=")).Trim, sKey, StringComparison.OrdinalIgnoreCase) Then
+                    If IsKeyLine(sTrimmed, sKey) Then
                         oLines(i) = sKey & "=" & sValue
                         IO.File.WriteAllLines(sFile, oLines)
                         Return
@@ -60,4 +60,11 @@ Module modINI
             WriteToErrorLog("modINI", "WriteIni", ex.Message, Erl)
         End Try
     End Sub
+
+    ''' <summary>
+    ''' True when the trimmed line is "sKey=..."; the key's case is ignored.
+    ''' </summary>
+    Private Function IsKeyLine(sTrimmed As String, sKey As String) As Boolean
+        Return sTrimmed.Contains("=") AndAlso String.Equals(sTrimmed.Substring(0, sTrimmed.IndexOf("=")).Trim, sKey, StringComparison.OrdinalIgnoreCase)
+    End Function
 End Module
