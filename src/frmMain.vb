@@ -82,9 +82,15 @@ Public Class frmMain
                 item.SubItems.Add("")                                                                                        'Metric_col
                 item.SubItems.Add(ReturnMySpeed(ni.Speed))                                                                   'Speed_col
                 ' This Index cell is the IPv4 interface index. Both PowerShell commands take it as
-                ' -InterfaceIndex. If any call in the loop throws, the rows added so far stay, and
-                ' Finally still colors them and sets the status.
-                item.SubItems.Add(ni.GetIPProperties.GetIPv4Properties.Index)                                                'Index_c
+                ' -InterfaceIndex. An interface without IPv4, such as an IPv6-only tunnel, has none:
+                ' its cell stays empty and the loop goes on. If any other call in the loop throws,
+                ' the rows added so far stay, and Finally still colors them and sets the status.
+                Dim sIPv4Index As String = ""
+                Try
+                    sIPv4Index = ni.GetIPProperties.GetIPv4Properties.Index
+                Catch exIPv4 As System.Net.NetworkInformation.NetworkInformationException
+                End Try
+                item.SubItems.Add(sIPv4Index)                                                                                'Index_c
                 item.SubItems.Add("")                                                                                        'Type_c
                 ListView1.Items.Add(item)
             Next
@@ -301,17 +307,19 @@ Public Class frmMain
         Try
 
             sReturnResult = ""
-            Dim process As New System.Diagnostics.Process()
-            process.StartInfo.FileName = sExecutableFullPath
-            process.StartInfo.Arguments = sArguments
-            process.StartInfo.RedirectStandardOutput = True
-            process.StartInfo.RedirectStandardError = True
-            process.StartInfo.UseShellExecute = False
-            process.StartInfo.CreateNoWindow = bCreateNoWindow
-            process.Start()
+            Using process As New System.Diagnostics.Process()
+                process.StartInfo.FileName = sExecutableFullPath
+                process.StartInfo.Arguments = sArguments
+                process.StartInfo.RedirectStandardOutput = True
+                process.StartInfo.RedirectStandardError = True
+                process.StartInfo.UseShellExecute = False
+                process.StartInfo.CreateNoWindow = bCreateNoWindow
+                process.Start()
 
-            sReturnResult = process.StandardOutput.ReadToEnd
-            sReturnErrors = process.StandardError.ReadToEnd
+                sReturnResult = process.StandardOutput.ReadToEnd
+                sReturnErrors = process.StandardError.ReadToEnd
+                process.WaitForExit()
+            End Using
             ' Success means only that nothing was written to stderr. The exit code is not read.
             If sReturnErrors = "" Then
                 bReturn = True
@@ -438,6 +446,8 @@ Public Class frmMain
             Dim sError2 As String = ""
             If RunAndReturnResultOrError(sExecutable, sCommandLine, sResult, sError2) Then
                 bReturn = True
+            Else
+                WriteToErrorLog(msModuleName, "SwitchNetworkProfile", sError2, 0)
             End If
 
         Catch ex As Exception

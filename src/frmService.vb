@@ -47,18 +47,18 @@ Public Class frmService
     Private Sub cmdServiceRestart_Click(sender As Object, e As EventArgs) Handles cmdServiceRestart.Click
         Try
             SetStatus("Stoping Service...", Drawing.Color.Yellow)
-            ' Start runs only when Stop reports success, and waits two seconds after it.
+            ' Start runs only when Stop reports success, and waits two seconds after it. "Finished"
+            ' is shown only when both succeed, so a failure's message stays in the status bar.
             If modServices.ServiceControl(txtServiceServiceName.Text, modServices.ServiceFunction_enum.Stop_e, Me, "", "", "", "", "") Then
                 modProgram.Wait(2)
                 SetStatus("Starting Service...", Drawing.Color.Yellow)
                 If modServices.ServiceControl(txtServiceServiceName.Text, modServices.ServiceFunction_enum.Start_e, Me, "", "", "", "", "") Then
+                    SetStatus("Finished")
                 End If
             End If
         Catch ex As Exception
             modErrorHandling.WriteToErrorLog(msModuleName, "cmdServiceStop_Click", ex.Message, Erl())
             SetStatus("Something went wrong")
-        Finally
-            SetStatus("Finished")
         End Try
     End Sub
 
