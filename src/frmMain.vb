@@ -232,7 +232,7 @@ Public Class frmMain
             For Each item As ListViewItem In ListView1.Items
                 x = x + 1
                 Dim bOkToReadThis As Boolean = False
-                Dim sIP As String = item.SubItems(ListCol_e.Gate_e).Text.ToString
+                Dim sIP As String = item.SubItems(ListCol_e.Gate_e).Text
                 Dim sStatus As String = item.SubItems(ListCol_e.OperationalStatus_e).Text
                 Dim sIPv4 As String = item.SubItems(ListCol_e.IP_e).Text
                 SetStatus("Reading Type: " & x & " of " & ListView1.Items.Count, Color.Yellow)
@@ -282,12 +282,12 @@ Public Class frmMain
             ' The table header is hidden, so the output is only the category word plus line
             ' breaks. FixMyNICs compares the trimmed text with "Public" exactly.
             sCommandLine = "Get-NetConnectionProfile -InterfaceIndex " & iIndex & " | select networkcategory | Format-Table -HideTableHeaders"
-            Dim sReturn2 As String = ""
+            Dim sError As String = ""
 
             ' RunAndReturnResultOrError sets sReturn to "" before reading output. So "N/A"
             ' survives only if an exception happens before that call. When stderr is not empty,
             ' the raw untrimmed stdout is returned.
-            If RunAndReturnResultOrError(sExecutable, sCommandLine, sReturn, sReturn2) Then
+            If RunAndReturnResultOrError(sExecutable, sCommandLine, sReturn, sError) Then
                 sReturn = sReturn.Replace(vbCrLf, "").Trim
             End If
         Catch ex As Exception
@@ -325,14 +325,6 @@ Public Class frmMain
                 bReturn = True
             Else
                 bReturn = False
-            End If
-
-            If sReturnResult = "" Then
-                sReturnResult = ""
-            End If
-
-            If sReturnErrors = "" Then
-                sReturnErrors = ""
             End If
         Catch ex As Exception
             WriteToErrorLog(msModuleName, "RunPowerShellScriptAndReturnResult", ex.Message, Erl)
@@ -426,8 +418,6 @@ Public Class frmMain
     Public Function SwitchNetworkProfile(iIndex As Integer, bSetProfileToPublic As Boolean) As Boolean
 
         Dim bReturn As Boolean = False
-        Dim sReturn As String = ""
-        Dim sError As String = ""
         Dim sNetTypeText As String = ""
 
         Try
@@ -443,15 +433,15 @@ Public Class frmMain
             ' cell.
             Dim sCommandLine As String = "Set-NetConnectionProfile -InterfaceIndex " & iIndex & " -NetworkCategory " & sNetTypeText
             Dim sResult As String = ""
-            Dim sError2 As String = ""
-            If RunAndReturnResultOrError(sExecutable, sCommandLine, sResult, sError2) Then
+            Dim sError As String = ""
+            If RunAndReturnResultOrError(sExecutable, sCommandLine, sResult, sError) Then
                 bReturn = True
             Else
-                WriteToErrorLog(msModuleName, "SwitchNetworkProfile", sError2, 0)
+                WriteToErrorLog(msModuleName, "SwitchNetworkProfile", sError, 0)
             End If
 
         Catch ex As Exception
-            WriteToErrorLog(msModuleName, "NetworkTrypes", ex.Message & sError, Erl)
+            WriteToErrorLog(msModuleName, "NetworkTrypes", ex.Message, Erl)
         End Try
 
         Return bReturn
@@ -483,7 +473,7 @@ Public Class frmMain
         Try
             Dim sReturn As String = ""
             sReturn = sPath.ToString
-            If sReturn.ToString.Contains(" ") Then
+            If sReturn.Contains(" ") Then
                 sReturn = Chr(34) & sReturn & Chr(34)
             End If
             Return sReturn
@@ -541,7 +531,6 @@ Public Class frmMain
                     lblServiceStatus.BackColor = Color.LightPink
                 End If
             End If
-            ServiceStatus = Nothing
         Catch ex As Exception
             WriteToErrorLog(msModuleName, "TimerService_Tick", ex.Message, Erl)
         End Try
