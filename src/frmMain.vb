@@ -58,10 +58,10 @@ Public Class frmMain
             SetStatus("Getting Internal IP Info...", Color.Yellow)
             ListView1.Items.Clear()
 
-            Dim fNetInt() As System.Net.NetworkInformation.NetworkInterface
-            fNetInt = System.Net.NetworkInformation.NetworkInterface.GetAllNetworkInterfaces
+            Dim oNetInterfaces() As System.Net.NetworkInformation.NetworkInterface
+            oNetInterfaces = System.Net.NetworkInformation.NetworkInterface.GetAllNetworkInterfaces
 
-            For Each Ni As System.Net.NetworkInformation.NetworkInterface In fNetInt
+            For Each ni As System.Net.NetworkInformation.NetworkInterface In oNetInterfaces
 
                 Dim item As New ListViewItem
                 item.Text = ni.NetworkInterfaceType.ToString                                                                 'Type_col
@@ -232,22 +232,22 @@ Public Class frmMain
             For Each item As ListViewItem In ListView1.Items
                 x = x + 1
                 Dim bOkToReadThis As Boolean = False
-                Dim sIP As String = item.SubItems(ListCol_e.Gate_e).Text
+                Dim sGateway As String = item.SubItems(ListCol_e.Gate_e).Text
                 Dim sStatus As String = item.SubItems(ListCol_e.OperationalStatus_e).Text
                 Dim sIPv4 As String = item.SubItems(ListCol_e.IP_e).Text
                 SetStatus("Reading Type: " & x & " of " & ListView1.Items.Count, Color.Yellow)
 
                 ' Non-numeric or missing text gives 0. In active-only mode, 0 keeps the row from
                 ' being read.
-                Dim iCounter As Integer = MakeZeroIfNull(item.SubItems(ListCol_e.Index_e).Text)
+                Dim iInterfaceIndex As Integer = MakeZeroIfNull(item.SubItems(ListCol_e.Index_e).Text)
 
                 ' Item 0 is "Only Read Active NICs". It needs a gateway and an address, a gateway
                 ' not starting with "169" (the link-local range), status "Up" and an index above
                 ' 0. Item 1 reads every row.
                 If cboReadAllNic.SelectedIndex = 0 Then
-                    If sIP <> "" And sIPv4.Trim <> "" Then
-                        If Not sIP.Substring(0, 3) = "169" Then
-                            If sStatus = "Up" And iCounter > 0 Then
+                    If sGateway <> "" And sIPv4.Trim <> "" Then
+                        If Not sGateway.Substring(0, 3) = "169" Then
+                            If sStatus = "Up" And iInterfaceIndex > 0 Then
                                 bOkToReadThis = True
                             End If
                         End If
@@ -256,7 +256,7 @@ Public Class frmMain
                     bOkToReadThis = True
                 End If
                 If bOkToReadThis Then
-                    item.SubItems(ListCol_e.Type_e).Text = ReturnNetworkTypeFromIndex(iCounter).Trim
+                    item.SubItems(ListCol_e.Type_e).Text = ReturnNetworkTypeFromIndex(iInterfaceIndex).Trim
                 End If
             Next
         Catch ex As Exception
@@ -402,8 +402,8 @@ Public Class frmMain
         Try
             If ListView1.SelectedItems.Count > 0 Then
                 For Each oItem As ListViewItem In ListView1.SelectedItems
-                    Dim iCounter As Integer = MakeZeroIfNull(oItem.SubItems(ListCol_e.Index_e).Text)
-                    If SwitchNetworkProfile(iCounter, bSetProfileToPublic) Then
+                    Dim iInterfaceIndex As Integer = MakeZeroIfNull(oItem.SubItems(ListCol_e.Index_e).Text)
+                    If SwitchNetworkProfile(iInterfaceIndex, bSetProfileToPublic) Then
                         RefreshEverything()
                         bReturn = True
                     End If
@@ -575,8 +575,8 @@ Public Class frmMain
             RefreshEverything()
             For Each item As ListViewItem In ListView1.Items
                 If item.SubItems(ListCol_e.Type_e).Text = "Public" Then
-                    Dim iCounter As Integer = MakeZeroIfNull(item.SubItems(ListCol_e.Index_e).Text)
-                    If SwitchNetworkProfile(iCounter, False) Then
+                    Dim iInterfaceIndex As Integer = MakeZeroIfNull(item.SubItems(ListCol_e.Index_e).Text)
+                    If SwitchNetworkProfile(iInterfaceIndex, False) Then
 
                     End If
                     RefreshEverything()
